@@ -2,9 +2,16 @@ Public Class SettingsTests
 
     Private Const Purchase As String = "Please purchase at www.NorlarixMobileSolutions.example to enable personalisation. Thank you."
 
+    ''' <summary>
+    ''' The settings lists in the order of the registration file: hour, minute, day, month, year,
+    ''' price per packet, smoked per day.
+    ''' </summary>
+    Private Shared Function Lists(ByVal form As Form1) As ComboBox()
+        Return {form.cmbHours, form.cmbMinutes, form.cmbDay, form.cmbMonth, form.cmbYear, form.cmbPricePerPacket, form.cmbNoSmokedPerDay}
+    End Function
+
     Private Shared Function Selected(ByVal form As Form1) As String()
-        Return {form.cmbHours.Text, form.cmbMinutes.Text, form.cmbDay.Text, form.cmbMonth.Text, form.cmbYear.Text,
-                form.cmbPricePerPacket.Text, form.cmbNoSmokedPerDay.Text}
+        Return Lists(form).Select(Function(list) list.Text).ToArray()
     End Function
 
     ''' <summary>
@@ -15,9 +22,8 @@ Public Class SettingsTests
         Dim form As Form1 = session.Start()
         session.Field("flgMyLastCigaretteIsRegistered") = True
         Assert.Empty(session.Click(form.mnuSettings))
-        Dim lists As ComboBox() = {form.cmbHours, form.cmbMinutes, form.cmbDay, form.cmbMonth, form.cmbYear, form.cmbPricePerPacket, form.cmbNoSmokedPerDay}
-        For i As Integer = 0 To lists.Length - 1
-            lists(i).Text = picked(i)
+        For i As Integer = 0 To picked.Length - 1
+            Lists(form)(i).Text = picked(i)
         Next
         Return form
     End Function
@@ -44,8 +50,7 @@ Public Class SettingsTests
             Assert.True(form.fraSettings.Visible)
             Assert.Equal("Save", form.mnuVarious.Text)
             Assert.False(form.mnuMenu.Enabled)
-            Assert.Equal({24, 60, 31, 12, 80, 500, 100}, {form.cmbHours.Items.Count, form.cmbMinutes.Items.Count, form.cmbDay.Items.Count,
-                         form.cmbMonth.Items.Count, form.cmbYear.Items.Count, form.cmbPricePerPacket.Items.Count, form.cmbNoSmokedPerDay.Items.Count})
+            Assert.Equal({24, 60, 31, 12, 80, 500, 100}, Lists(form).Select(Function(list) list.Items.Count))
             Assert.Equal({"13", "45", "4", "7", "2019", "4.50", "20"}, Selected(form))
         End Using
     End Sub
