@@ -475,10 +475,10 @@ Public Class Form1
         picBar.Left = 17
         ' The bottom edge stays at 192. The height grows with the sum, and at 10000 the bar
         ' reaches its full 112 px.
-        If ((intY * 365) + (intM * 30) + intD) / 10000 * 112 < 112 Then
+        If ((intY * 365) + intD) / 10000 * 112 < 112 Then
 
-            picBar.Top = 192 - ((((intY * 365) + (intM * 30) + intD) / 10000) * 112)
-            picBar.Height = ((((intY * 365) + (intM * 30) + intD) / 10000) * 112)
+            picBar.Top = 192 - ((((intY * 365) + intD) / 10000) * 112)
+            picBar.Height = ((((intY * 365) + intD) / 10000) * 112)
 
         Else
             picBar.Top = 80
@@ -788,9 +788,8 @@ Public Class Form1
 
         cmbMonth.SelectedIndex = intSelectedMonthIndex
 
-        ' Years 1941 to 2020. A quit year outside that range leaves index 0, so 1941 is shown and
-        ' would be saved.
-        For i = 1 To 80
+        ' Years 1941 to the current year.
+        For i = 1 To Year(Now) - 1940
             cmbYear.Items.Add(CStr(1940 + i))
             If Year(datDateStopped) = 1940 + i Then
                 intSelectedYearIndex = i - 1
@@ -1352,11 +1351,11 @@ Public Class Form1
         'MsgBar
 
         picBar.Left = 18
-        If ((intY * 365) + (intM * 30) + intD) / 10000 * 64 < 64 Then
+        If ((intY * 365) + intD) / 10000 * 64 < 64 Then
 
             ' The bottom edge stays at 129, with a full height of 64 px.
-            picBar.Top = 129 - ((((intY * 365) + (intM * 30) + intD) / 10000) * 64)
-            picBar.Height = ((((intY * 365) + (intM * 30) + intD) / 10000) * 64)
+            picBar.Top = 129 - ((((intY * 365) + intD) / 10000) * 64)
+            picBar.Height = ((((intY * 365) + intD) / 10000) * 64)
 
         Else
             picBar.Top = 65
@@ -1675,10 +1674,10 @@ Public Class Form1
         picBar.Left = 17
 
         ' The bottom edge stays at 148, with a full height of 98 px.
-        If ((intY * 365) + (intM * 30) + intD) / 10000 * 98 < 98 Then
+        If ((intY * 365) + intD) / 10000 * 98 < 98 Then
 
-            picBar.Top = 148 - ((((intY * 365) + (intM * 30) + intD) / 10000) * 98)
-            picBar.Height = ((((intY * 365) + (intM * 30) + intD) / 10000) * 98)
+            picBar.Top = 148 - ((((intY * 365) + intD) / 10000) * 98)
+            picBar.Height = ((((intY * 365) + intD) / 10000) * 98)
 
         Else
             picBar.Top = 50

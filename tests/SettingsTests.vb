@@ -43,15 +43,15 @@ Public Class SettingsTests
         Using session As New Session()
             Dim form As Form1 = session.Start()
             session.Field("flgMyLastCigaretteIsRegistered") = True
-            session.Field("datDateStopped") = #7/4/2019 1:45:00 PM#
+            session.Field("datDateStopped") = New Date(Date.Today.Year, 7, 4, 13, 45, 0)
             session.Field("dblPricePerPacket") = 4.5
             session.Field("intSmokedPerDay") = 20L
             Assert.Empty(session.Click(form.mnuSettings))
             Assert.True(form.fraSettings.Visible)
             Assert.Equal("Save", form.mnuVarious.Text)
             Assert.False(form.mnuMenu.Enabled)
-            Assert.Equal({24, 60, 31, 12, 80, 500, 100}, Lists(form).Select(Function(list) list.Items.Count))
-            Assert.Equal({"13", "45", "4", "7", "2019", "4.50", "20"}, Selected(form))
+            Assert.Equal({24, 60, 31, 12, Date.Today.Year - 1940, 500, 100}, Lists(form).Select(Function(list) list.Items.Count))
+            Assert.Equal({"13", "45", "4", "7", CStr(Date.Today.Year), "4.50", "20"}, Selected(form))
         End Using
     End Sub
 

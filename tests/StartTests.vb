@@ -21,14 +21,15 @@ Public Class StartTests
     Public Sub Start_ShowsTodaysMessageAndTicksFillTheCountersInTheScreensLayout()
         Dim screen As Drawing.Rectangle = System.Windows.Forms.Screen.PrimaryScreen.Bounds
         ' Per layout: not smoked, extra life, fatalities, heart, lung, the icons' travel
-        ' (top, bottom, second icon after 1000 days) and the bar (top and height after 1000 days).
+        ' (top, bottom, second icon after 1000 days) and the bar (top and height after 1000 days),
+        ' which the 20 minutes leave as they are.
         Dim expected As Object()
         If screen.Width < screen.Height Then
-            expected = {"10000.0000", " hrs and 0 mins", "^9589017\.\d\d$", "72.9788%", "86.4894%", 74, 171, 101, 181, 11}
+            expected = {"10000.1389", " hrs and 0 mins", "^9589150\.\d\d$", "72.9784%", "86.4892%", 74, 171, 101, 181, 11}
         ElseIf screen.Width = screen.Height Then
-            expected = {"10000", " hrs and 0 mins", "^9589018$", "73%", "86%", 60, 137, 81, 123, 6}
+            expected = {"10000", " hrs and 0 mins", "^9589151$", "73%", "86%", 60, 137, 81, 123, 6}
         Else
-            expected = {"10000.0", " hrs, 0 mins, and 0 seconds.", "^9589018$", "72.98%", "86.49%", 44, 126, 66, 138, 10}
+            expected = {"10000.1", " hrs, 0 mins, and 50 seconds.", "^9589151$", "72.98%", "86.49%", 44, 126, 66, 138, 10}
         End If
 
         Using session As New Session()
@@ -37,9 +38,9 @@ Public Class StartTests
             Assert.StartsWith("Non Smoker: 0y, 0d, 0h, ", form.lblNotSmokedFor.Text)
             Assert.All({form.picI1, form.picI2, form.picI3, form.picI4, form.picI5}, Sub(icon) Assert.Equal(expected(5), icon.Top))
 
-            ' 1000 days without a cigarette, at the defaults of 10 a day and 3 a packet.
-            session.Field("curSecondsStoppedFor") = 1000.0 * 86400
-            session.PumpUntil(Function() form.lblNotSmokedFor.Text = "Non Smoker: 2y, 270d, 0h, 0m")
+            ' 1000 days and 20 minutes without a cigarette, at the defaults of 10 a day and 3 a packet.
+            session.Field("curSecondsStoppedFor") = 1000.0 * 86400 + 20 * 60
+            session.PumpUntil(Function() form.lblNotSmokedFor.Text = "Non Smoker: 2y, 270d, 0h, 20m")
             Assert.Equal("$1500", form.lblSaved.Text)
             Assert.Equal(expected(0), form.lblNotSmoked.Text)
             Assert.Equal("Extra 0 yrs, 41 days, 16" & expected(1), form.lblLifeExpectancy.Text)
