@@ -288,10 +288,10 @@ Public Class Form1
 
         STREAM_GENERAL = ASM_GENERAL.GetManifestResourceStream("MLC2007.Black.gif")
         picI1.Image = New Bitmap(STREAM_GENERAL)
-        picI2.Image = New Bitmap(STREAM_GENERAL)
-        picI3.Image = New Bitmap(STREAM_GENERAL)
-        picI4.Image = New Bitmap(STREAM_GENERAL)
-        picI5.Image = New Bitmap(STREAM_GENERAL)
+        picI2.Image = New Bitmap(ASM_GENERAL.GetManifestResourceStream("MLC2007.Black.gif"))
+        picI3.Image = New Bitmap(ASM_GENERAL.GetManifestResourceStream("MLC2007.Black.gif"))
+        picI4.Image = New Bitmap(ASM_GENERAL.GetManifestResourceStream("MLC2007.Black.gif"))
+        picI5.Image = New Bitmap(ASM_GENERAL.GetManifestResourceStream("MLC2007.Black.gif"))
         STREAM_GENERAL = ASM_GENERAL.GetManifestResourceStream("MLC2007.NewBar.gif")
         picBar.Image = New Bitmap(STREAM_GENERAL)
 
@@ -1338,14 +1338,14 @@ Public Class Form1
         dblSaved = (((3.20616E+08 - dblResult) / 3.20616E+08) * 100) * 0.999
         If dblSaved < 0 Then dblSaved = 0
         ' Whole percent only, to fit the 30 px label.
-        lblHeart.Text = FormatNumber(dblSaved, 0, TriState.False, TriState.False, TriState.False) & "%"
+        lblHeart.Text = FormatNumber(dblSaved, 0, TriState.True, TriState.False, TriState.False) & "%"
 
         dblSaved = 50 + ((((3.20616E+08 - dblResult) / 3.20616E+08) * 50) * 0.999)
         If dblSaved < 0 Then
             dblSaved = 0
         End If
 
-        lblLung.Text = FormatNumber(dblSaved, 0, TriState.False, TriState.False, TriState.False) & "%"
+        lblLung.Text = FormatNumber(dblSaved, 0, TriState.True, TriState.False, TriState.False) & "%"
 
         ' 320,616,000 seconds 320.616 million seconds life expectancy = 100,000 days
         'MsgBar

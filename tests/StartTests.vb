@@ -22,14 +22,14 @@ Public Class StartTests
         Dim screen As Drawing.Rectangle = System.Windows.Forms.Screen.PrimaryScreen.Bounds
         ' Per layout: not smoked, extra life, fatalities, heart, lung, the icons' travel
         ' (top, bottom, second icon after 1000 days) and the bar (top and height after 1000 days),
-        ' which the 20 minutes leave as they are.
+        ' which the 20 minutes leave as they are; then heart after 4000 days.
         Dim expected As Object()
         If screen.Width < screen.Height Then
-            expected = {"10000.1389", " hrs and 0 mins", "^9589150\.\d\d$", "72.9784%", "86.4892%", 74, 171, 101, 181, 11}
+            expected = {"10000.1389", " hrs and 0 mins", "^9589150\.\d\d$", "72.9784%", "86.4892%", 74, 171, 101, 181, 11, "0.0000%"}
         ElseIf screen.Width = screen.Height Then
-            expected = {"10000", " hrs and 0 mins", "^9589151$", "73%", "86%", 60, 137, 81, 123, 6}
+            expected = {"10000", " hrs and 0 mins", "^9589151$", "73%", "86%", 60, 137, 81, 123, 6, "0%"}
         Else
-            expected = {"10000.1", " hrs, 0 mins, and 50 seconds.", "^9589151$", "72.98%", "86.49%", 44, 126, 66, 138, 10}
+            expected = {"10000.1", " hrs, 0 mins, and 50 seconds.", "^9589151$", "72.98%", "86.49%", 44, 126, 66, 138, 10, ".00%"}
         End If
 
         Using session As New Session()
@@ -50,6 +50,10 @@ Public Class StartTests
             Assert.Equal({expected(6), expected(7), expected(6), expected(6), expected(6)},
                          {form.picI1.Top, form.picI2.Top, form.picI3.Top, form.picI4.Top, form.picI5.Top})
             Assert.Equal({expected(8), expected(9)}, {form.picBar.Top, form.picBar.Height})
+
+            session.Field("curSecondsStoppedFor") = 4000.0 * 86400 + 20 * 60
+            session.PumpUntil(Function() form.lblNotSmokedFor.Text = "Non Smoker: 10y, 350d, 0h, 20m")
+            Assert.Equal(expected(10), form.lblHeart.Text)
         End Using
     End Sub
 
