@@ -46,12 +46,9 @@ Public Class Form1
     ''' chosen by that caption.
     ''' </summary>
     Private Sub mnuVarious_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuVarious.Click
-        Dim strExitText As String
-
-        strExitText = mnuVarious.Text
         ' The cases must match the exact captions set in MENU_REGISTER, mnuSettings_Click,
         ' RegisterOK and SaveSettings. Any other caption does nothing.
-        Select Case strExitText
+        Select Case mnuVarious.Text
             Case "Exit"
                 Application.Exit()
             Case "Register"
