@@ -103,7 +103,7 @@ Public Class Form1
     ''' </summary>
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        strProgramDirectory = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase.ToString)
+        strProgramDirectory = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase)
         lblPurchaseWebsite.Text = "www.NorlarixMobileSolutions.example"
         lblPurchaseWebsite2.Text = lblPurchaseWebsite.Text
 
@@ -871,7 +871,7 @@ Public Class Form1
 
 
         Dim strPath As String
-        strPath = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase.ToString)
+        strPath = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase)
         strPath = strPath & "\SPHelpMLC.htm"
 
 
@@ -899,7 +899,7 @@ Public Class Form1
 
     Private Sub Form1_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Resize
 
-        strProgramDirectory = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase.ToString)
+        strProgramDirectory = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase)
         ' At 480 pixels or more in either dimension, only VGA is set and the three layout flags
         ' keep their previous values. With all three false, Load uses the landscape layout and the
         ' tick handler updates nothing.
