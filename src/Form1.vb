@@ -662,7 +662,7 @@ Public Class Form1
     ''' </summary>
     Private Sub CREATE_REG_FILE()
 
-        Dim oFileReader As StreamWriter
+        Dim oFileWriter As StreamWriter
         Try
             ' A failed delete, such as when there is no file yet, is ignored. CreateText below
             ' replaces the file anyway.
@@ -671,18 +671,18 @@ Public Class Form1
         End Try
 
         Try
-            oFileReader = File.CreateText("\Windows\MLCReg2007.txt")
+            oFileWriter = File.CreateText("\Windows\MLCReg2007.txt")
             Dim strKeyName_VERSION_MLC_My_Last_Cigarette As String = Security.Key_Required_To_Register()
-            oFileReader.WriteLine(strKeyName_VERSION_MLC_My_Last_Cigarette)
-            oFileReader.WriteLine(CStr(Hour(datDateStopped)))
-            oFileReader.WriteLine(CStr(Minute(datDateStopped)))
-            oFileReader.WriteLine(CStr(Day(datDateStopped)))
-            oFileReader.WriteLine(CStr(Month(datDateStopped)))
-            oFileReader.WriteLine(CStr(Year(datDateStopped)))
-            oFileReader.WriteLine(CStr(dblPricePerPacket))
-            oFileReader.WriteLine(CStr(intSmokedPerDay))
-            oFileReader.Close()
-            oFileReader = Nothing
+            oFileWriter.WriteLine(strKeyName_VERSION_MLC_My_Last_Cigarette)
+            oFileWriter.WriteLine(CStr(Hour(datDateStopped)))
+            oFileWriter.WriteLine(CStr(Minute(datDateStopped)))
+            oFileWriter.WriteLine(CStr(Day(datDateStopped)))
+            oFileWriter.WriteLine(CStr(Month(datDateStopped)))
+            oFileWriter.WriteLine(CStr(Year(datDateStopped)))
+            oFileWriter.WriteLine(CStr(dblPricePerPacket))
+            oFileWriter.WriteLine(CStr(intSmokedPerDay))
+            oFileWriter.Close()
+            oFileWriter = Nothing
         Catch exp As Exception
             ' On a write failure the message is shown, and the in-memory flags and values are left
             ' as they were.
