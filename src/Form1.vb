@@ -824,30 +824,30 @@ Public Class Form1
     ''' </summary>
     Private Sub Save_New_Settings()
 
-        Dim strDateStopped As Date, d As String
+        Dim datSaveTime As Date, strDateStopped As String
 
         If Day("01/03/2002") = 1 Then
-            d = cmbDay.Text & "/" & cmbMonth.Text & "/" & cmbYear.Text & " " & cmbHours.Text & ":" & cmbMinutes.Text & ":00"
+            strDateStopped = cmbDay.Text & "/" & cmbMonth.Text & "/" & cmbYear.Text & " " & cmbHours.Text & ":" & cmbMinutes.Text & ":00"
         Else
-            d = cmbMonth.Text & "/" & cmbDay.Text & "/" & cmbYear.Text & " " & cmbHours.Text & ":" & cmbMinutes.Text & ":00"
+            strDateStopped = cmbMonth.Text & "/" & cmbDay.Text & "/" & cmbYear.Text & " " & cmbHours.Text & ":" & cmbMinutes.Text & ":00"
         End If
 
         ' Rejects dates that do not exist, such as 31 for February. Nothing is changed in that
         ' case.
-        If IsDate(d) = False Then
+        If IsDate(strDateStopped) = False Then
             MsgBox("INVALID DATE ! The date you selected does not exist. Your settings have not been changed.", (vbExclamation + vbOKOnly), "Settings")
         Else
             ' Now is read once, so the future check and the elapsed count below use the same
             ' instant.
-            strDateStopped = Now()
-            If DateDiff(DateInterval.Second, strDateStopped, CDate(d)) > 0 Then
+            datSaveTime = Now()
+            If DateDiff(DateInterval.Second, datSaveTime, CDate(strDateStopped)) > 0 Then
                 MsgBox("INVALID DATE ! The date you selected is in the future. Your settings have not been changed.", (vbExclamation + vbOKOnly), "Settings")
             Else
-                datDateStopped = d
+                datDateStopped = strDateStopped
                 intSmokedPerDay = RTrim(cmbNoSmokedPerDay.Text)
                 dblPricePerPacket = RTrim(cmbPricePerPacket.Text)
                 ' This resets the tick-accumulated count to real elapsed seconds.
-                curDifInSeconds = DateDiff("s", datDateStopped, strDateStopped)
+                curDifInSeconds = DateDiff("s", datDateStopped, datSaveTime)
                 curSecondsStoppedFor = curDifInSeconds
                 ' The file is written only after all three values have been accepted.
                 CREATE_REG_FILE()
